@@ -1,3 +1,14 @@
+Public Class Form1
+
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+        ' The dates go without their time of day, so both ends of the period are inclusive.
+        Dim pageSearch As New PageSearch(TextBox1.Text, Split(TextBox2.Text, " "), DateTimePicker1.Value.Date, DateTimePicker2.Value.Date)
+        pageSearch.ShowDialog()
+        TextBox3.Text = pageSearch.getURLList()
+    End Sub
+
+End Class
+
 Public Class PageSearch
     Inherits Form2
 
