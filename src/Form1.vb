@@ -52,13 +52,13 @@ Public Class PageSearch
                     Dim cellText As String = tds(tdNo).InnerText
                     ' The date is taken as the second space-separated word of the cell text.
                     Dim dateStr As String = Split(cellText, " ")(1)
-                    Dim dates As Date = Date.Parse(dateStr)
+                    Dim threadDate As Date = Date.Parse(dateStr)
                     ' The second link in the cell, at index 1, is taken as the thread address.
                     Dim link As HtmlElement = tds(tdNo).GetElementsByTagName("a")(1)
                     Dim href As String = link.GetAttribute("href")
 
                     ' Both ends of the range are inclusive.
-                    If (m_startDate.CompareTo(dates) <= 0) And (m_endDate.CompareTo(dates) >= 0) Then
+                    If (m_startDate.CompareTo(threadDate) <= 0) And (m_endDate.CompareTo(threadDate) >= 0) Then
                         Dim pageFinder As New FindOfPage(href, m_words)
                         ' ShowDialog blocks, so threads are checked one at a time in listing
                         ' order.
