@@ -104,10 +104,10 @@ Public Class FindOfPage
     End Sub
 
     Protected Overrides Sub DocumentCompleted()
-        Dim htmlValue As String = WebBrowser1.Document.Body.InnerText
+        Dim pageText As String = WebBrowser1.Document.Body.InnerText
 
         For wordNo As Integer = 0 To m_words.Length - 1
-            If htmlValue.IndexOf(m_words(wordNo)) = -1 Then
+            If pageText.IndexOf(m_words(wordNo)) = -1 Then
                 m_result = False
                 Exit For
             End If
